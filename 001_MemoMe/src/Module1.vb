@@ -164,9 +164,9 @@ Module Module1
 
 
       'Time=1/4/ 20/ 32/ 45
-      txtRecord = .ReadLine()
+      txtRecordTime = .ReadLine()
       ' Val takes the leading number, so non-numeric text gives 0.
-      RECORD_DURATION = Val(txtRecord)
+      RECORD_DURATION = Val(txtRecordTime)
 
       'How2Send=NATIVE
       'How2Send=OUTLOOK
