@@ -31,6 +31,16 @@ Public Class MemoMeTests
         Return main
     End Function
 
+    ' Answers the confirm screen with OK or Cancel and keeps the message it showed.
+    Private ConfirmText As String
+    Private Sub OnConfirm(ByVal tapOK As Boolean)
+        OnModal(Sub(f)
+                    Dim confirm As frmConfirm = CType(f, frmConfirm)
+                    ConfirmText = confirm.lblMSG.Text
+                    Tap(If(tapOK, confirm.imgOK, confirm.imgCancel))
+                End Sub)
+    End Sub
+
     Private Sub RecordMemo(ByVal ms As Integer)
         Module1.StartRecording()
         Pump(ms)
@@ -89,7 +99,7 @@ Public Class MemoMeTests
         Assert.Equal(2L, Module1.WAV_Duration(Memo))
 
         Module1.RECORD_DURATION = 1
-        OnModal(Sub(f) Tap(CType(f, frmConfirm).imgOK))
+        OnConfirm(True)
         Tap(main.imgRecord)
         Assert.Equal("MemoMe", LastModal)
         Assert.True(main.PBar.Visible)
@@ -101,13 +111,9 @@ Public Class MemoMeTests
     <Fact> Sub J3_UnsentMemoIsKeptOnCancel()
         Dim main As frmMain = OpenMain("me@example.com", "0", "English", "0", "30", "Personal")
         RecordMemo(2200)
-        Dim msg As String = Nothing
-        OnModal(Sub(f)
-                    msg = CType(f, frmConfirm).lblMSG.Text
-                    Tap(CType(f, frmConfirm).imgCancel)
-                End Sub)
+        OnConfirm(False)
         Tap(main.imgRecord)
-        Assert.StartsWith("There is an unsent Memo file.", msg)
+        Assert.StartsWith("There is an unsent Memo file.", ConfirmText)
         Assert.False(main.PBar.Visible)
         Assert.Equal(2L, Module1.WAV_Duration(Memo))
     End Sub
@@ -142,13 +148,9 @@ Public Class MemoMeTests
     <Fact> Sub J5_FailedSendOffersRetryAndKeepsMemo()
         Dim main As frmMain = OpenMain("me@example.com", "0", "English", "0", "30", "Nobody")
         RecordMemo(1000)
-        Dim msg As String = Nothing
-        OnModal(Sub(f)
-                    msg = CType(f, frmConfirm).lblMSG.Text
-                    Tap(CType(f, frmConfirm).imgCancel)
-                End Sub)
+        OnConfirm(False)
         Tap(main.imgSend)
-        Assert.Equal("Error Sending Memo" & vbCrLf & "Tap OK to retry", msg)
+        Assert.Equal("Error Sending Memo" & vbCrLf & "Tap OK to retry", ConfirmText)
         Assert.True(File.Exists(Memo))
         Assert.True(main.imgSend.Visible)
         Assert.Empty(Directory.GetFiles(Account))
