@@ -26,6 +26,11 @@ Namespace Microsoft.WindowsMobile.PocketOutlook
     End Class
 
     Public Class OutlookSession
+        Implements IDisposable
+
+        ' The session holds nothing here; on the handheld it holds the mail store open.
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
 
         Friend Shared ReadOnly Property MailStore() As String
             Get

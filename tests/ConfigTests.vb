@@ -51,6 +51,13 @@ Public Class ConfigTests
         Assert.False(form.ChkSoundFX.Checked)
         Assert.Equal("60", form.cmbRecordTime.Text)
         Assert.Equal("Work", form.cmbHow2Send.Text)
+
+        ' A handheld with no mail account: the list stays empty and the rest still loads.
+        CloseAll()
+        Directory.Delete(MailStore, True)
+        form = OpenParameters()
+        Assert.Empty(form.cmbHow2Send.Items)
+        Assert.Equal("me@example.com", form.txtEmail.Text)
     End Sub
 
     <Fact> Sub J9_SaveMailsWelcomeThenWritesINIThatMemoMeReads()

@@ -96,7 +96,7 @@ Module Module1
     Dim Success As Boolean = False
     Dim SaveMemoFN As String = ""
 
-    SaveMemoFN = MemoFilePath & "MemoMe-" & Format(Now, "ddMMyyyy") & "-" & Format(Now, "hhmmss") & ".wav"
+    SaveMemoFN = MemoFilePath & "MemoMe-" & Format(Now, "ddMMyyyy") & "-" & Format(Now, "HHmmss") & ".wav"
 
     ' How2Send is passed as the account name; the memo goes to the user's own address with no
     ' dialogs.
@@ -196,6 +196,7 @@ Module Module1
       fs = New System.IO.FileStream(MediaFN, IO.FileMode.Open, IO.FileAccess.Read)
       br = New System.IO.BinaryReader(fs)
 
+      Try
       'READ THE FIRST 12 BYTES
       buff = br.ReadChars(4) 'Chars RIFF
       temp_long = br.ReadInt32() 'File size
@@ -218,8 +219,10 @@ Module Module1
 
       avg_num_channels = temp
 
-      br.Close()
-      fs.Close()
+      Finally
+        br.Close()
+        fs.Close()
+      End Try
 
       Return file_size / (avg_bytes_per_sec * avg_num_channels)
 

@@ -100,9 +100,11 @@ Module Module1
         For i = 0 To outlook.EmailAccounts.Count - 1
             frmParameters.cmbHow2Send.Items.Add(outlook.EmailAccounts(i).Name)
         Next
+        outlook.Dispose()
 
-        ' Each list must already hold an item, since index 0 is invalid on an empty list.
-        frmParameters.cmbHow2Send.SelectedIndex = 0
+        ' Index 0 is invalid on an empty list: the account list holds an item only when the device
+        ' has a mail account.
+        If frmParameters.cmbHow2Send.Items.Count > 0 Then frmParameters.cmbHow2Send.SelectedIndex = 0
         frmParameters.cmbLanguage.SelectedIndex = 0
         frmParameters.cmbRecordTime.SelectedIndex = 0
         frmParameters.ChkSoundFX.Checked = True

@@ -176,7 +176,9 @@ Module Utils
         Dim Reader As Byte()
 
         Try
-            Reader = DirectCast(OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("ControlPanel\Owner").GetValue("Owner"), Byte())
+            Dim OwnerKey = OpenNETCF.Win32.Registry.CurrentUser.OpenSubKey("ControlPanel\Owner")
+            Reader = DirectCast(OwnerKey.GetValue("Owner"), Byte())
+            OwnerKey.Close()
 
             Select Case OwnerData
                 Case OwnerRecord.Name
