@@ -128,17 +128,13 @@ Public Class frmMain
         lblTELNERA.Top = Height - lblTELNERA.Height - 5
         lblVersion.Top = Height - lblVersion.Height - 5
         lblVersion.Text = "V " & "1.00.00"
-        Dim memoSound As String
-        memoSound = MemoFilePath & "\Splat.wav"
-        PlayWAV(memoSound)
+        PlayWAV(MemoFilePath & "\Splat.wav")
 
     End Sub
 
     Private Function Send() As Boolean
 
-        Dim blnRes As Boolean = False
-        blnRes = SendMailMemo_OUTLOOK()
-        Send = blnRes
+        Send = SendMailMemo_OUTLOOK()
 
     End Function
 
@@ -194,7 +190,7 @@ Public Class frmMain
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
 
-        RecTime = Val(RecTime.ToString) - 1
+        RecTime = RecTime - 1
         PBar.Value = PBar.Value + 1
         If RecTime <= 0 Then
             Timer2.Enabled = False
@@ -207,7 +203,7 @@ Public Class frmMain
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
-        PlayTime = Val(PlayTime.ToString) - 1
+        PlayTime = PlayTime - 1
         PBar.Value = PBar.Value + 1
         If PlayTime <= 0 Then
             Timer1.Enabled = False
