@@ -152,15 +152,15 @@ Module Module1
       txtEmail = .ReadLine()
 
       'AutoSave=1/0
-      flgAutoSaveMemo = IIf(.ReadLine = "1", True, False)
+      flgAutoSaveMemo = (.ReadLine = "1")
 
       'Language=English/Hebrew
       txtLanguage = .ReadLine()
       ' Any value other than Hebrew, in any case, selects English.
-      Language = IIf(UCase(txtLanguage) = UCase("Hebrew"), "H", "E")
+      Language = IIf(UCase(txtLanguage) = "HEBREW", "H", "E")
 
       'FX=1/0
-      flgSoundFX = IIf(.ReadLine = "1", True, False)
+      flgSoundFX = (.ReadLine = "1")
 
 
       'Time=1/4/ 20/ 32/ 45

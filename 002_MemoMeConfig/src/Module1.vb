@@ -119,9 +119,9 @@ Module Module1
         frmParameters.txtEmail.Text = StreamReader.ReadLine()
 
         ' Only the text "1" sets a flag; any other value, or a missing line, clears it.
-        frmParameters.chkSaveMemo.Checked = IIf(StreamReader.ReadLine() = "1", True, False) 'backup memos
+        frmParameters.chkSaveMemo.Checked = (StreamReader.ReadLine() = "1") 'backup memos
         frmParameters.cmbLanguage.Text = StreamReader.ReadLine()
-        frmParameters.ChkSoundFX.Checked = IIf(StreamReader.ReadLine() = "1", True, False) 'SoundFX
+        frmParameters.ChkSoundFX.Checked = (StreamReader.ReadLine() = "1") 'SoundFX
         frmParameters.cmbRecordTime.Text = StreamReader.ReadLine()
         frmParameters.cmbHow2Send.Text = StreamReader.ReadLine()
 
