@@ -20,7 +20,6 @@ Module Module1
     ''' </summary>
     Public Sub SaveINI()
 
-        Dim CurDir As String = ""
         Dim INIFullPath As String = INIFilePath & INIFileName
         Dim StreamWriter As System.IO.StreamWriter
         Dim VerificationSent As Boolean = False
@@ -91,7 +90,6 @@ Module Module1
     Public Sub LoadINI()
 
 
-        Dim CurDir As String = ""
         Dim INIFullPath As String = INIFilePath & INIFileName
         Dim i As Integer = 0
         Dim outlook As New OutlookSession()
@@ -110,7 +108,7 @@ Module Module1
         frmParameters.ChkSoundFX.Checked = True
         frmParameters.chkSaveMemo.Checked = False
 
-        If Not System.IO.File.Exists(AppPath & "\" & "MemoMe.INI") Then
+        If Not System.IO.File.Exists(INIFullPath) Then
 
             Exit Sub
         End If
