@@ -58,8 +58,8 @@ Module OUTLOOK_SendMail
             ' e-mail account set up on the device.
             myEmail.Send(AccountName)
 
-        Catch d As Exception
-            AnswerMsg = d.Message
+        Catch ex As Exception
+            AnswerMsg = ex.Message
             Success = False
         End Try
 
