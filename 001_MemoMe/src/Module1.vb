@@ -184,7 +184,7 @@ Module Module1
     Dim br As System.IO.BinaryReader
     Dim temp As Integer
     Dim temp_long As Long
-    Dim file_size, avg_bytes_per_sec, avg_num_channels As Long
+    Dim file_size, sample_rate, block_align As Long
     Dim buff(4) As Char
 
     'DETERMINE IF FILE EXISTS
@@ -197,34 +197,30 @@ Module Module1
       br = New System.IO.BinaryReader(fs)
 
       Try
-      'READ THE FIRST 12 BYTES
-      buff = br.ReadChars(4) 'Chars RIFF
-      temp_long = br.ReadInt32() 'File size
-      file_size = temp_long
-      buff = br.ReadChars(4) 'Chars WAVE
-      buff = br.ReadChars(4) 'Chars fmt
+        'READ THE FIRST 12 BYTES
+        buff = br.ReadChars(4) 'Chars RIFF
+        file_size = br.ReadInt32() 'File size
+        buff = br.ReadChars(4) 'Chars WAVE
+        buff = br.ReadChars(4) 'Chars fmt
 
 
-      temp_long = br.ReadInt32() 'Chunck length
-      temp = br.ReadInt16() 'PCM =1
-      temp = br.ReadInt16() 'Mono =1, Stereo =2 
+        temp_long = br.ReadInt32() 'Chunck length
+        temp = br.ReadInt16() 'PCM =1
+        temp = br.ReadInt16() 'Mono =1, Stereo =2 
 
-      'SEEK 22 BYTES INTO FILE
-      temp_long = br.ReadInt32() 'Frequency
-      avg_bytes_per_sec = temp_long
-      'SEEK 32 BYTES INTO FILE
-      temp = br.ReadInt16() 'Block size
-      temp = br.ReadInt16() 'Bits per second
-      temp = br.ReadInt16() 'Data size
-
-      avg_num_channels = temp
+        'SEEK 24 BYTES INTO FILE
+        sample_rate = br.ReadInt32() 'Frequency
+        'SEEK 28 BYTES INTO FILE
+        temp = br.ReadInt16() 'Bytes per second, low half
+        temp = br.ReadInt16() 'Bytes per second, high half
+        block_align = br.ReadInt16() 'Bytes per sample, all channels
 
       Finally
         br.Close()
         fs.Close()
       End Try
 
-      Return file_size / (avg_bytes_per_sec * avg_num_channels)
+      Return file_size / (sample_rate * block_align)
 
     End If
   End Function
