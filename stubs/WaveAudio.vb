@@ -1,7 +1,7 @@
-' Stand-in for the WaveAudio recorder of the handheld's microphone, a device that is not here.
-' RecordFor starts; Stop writes a silent PCM WAV file, mono, 16-bit, 11025 Hz, lasting the time
-' between the two calls (at most the seconds asked for), and closes the stream.
-Namespace WaveAudio
+' Stand-in for OpenNETCF.Media.WaveAudio, the recorder of the handheld's microphone, a device that
+' is not here. RecordFor starts; Stop writes a silent PCM WAV file, mono, 16-bit, 11025 Hz, lasting
+' the time between the two calls (at most the seconds asked for), and closes the stream.
+Namespace OpenNETCF.Media.WaveAudio
 
     Public Enum SoundFormats
         Mono16bit11kHz
