@@ -64,10 +64,10 @@ Module OUTLOOK_SendMail
       If ShowMsgs Then
         If HebrewMsgs Then
           AlertTitle = h_TitleFail
-          AlertText = "כישלון בהעברת ההודעה למשלוח" & vbCrLf & "ההודעה לא הועברה למשלוח" & vbCrLf & vbCrLf & AlertText
+          AlertText = h_Fail & vbCrLf & vbCrLf & AlertText
         Else
           AlertTitle = e_TitleFail
-          AlertText = "Message submission FAILED" & vbCrLf & "Your message was not submitted to outbox" & vbCrLf & vbCrLf & AlertText
+          AlertText = e_Fail & vbCrLf & vbCrLf & AlertText
         End If
         Beep()
         MsgBox(AlertText, MsgBoxStyle.Critical, AlertTitle)

@@ -83,12 +83,10 @@ Module OUTLOOK_SendMail
             If ShowMsgs Then
                 If HebrewMsgs Then
                     Title = h_TitleFail
-                    AnswerMsg = "כישלון בהעברת ההודעה למשלוח" + vbCrLf + _
-                        "ההודעה לא הועברה למשלוח" + vbCrLf + vbCrLf + AnswerMsg
+                    AnswerMsg = h_Fail + vbCrLf + vbCrLf + AnswerMsg
                 Else
                     Title = e_TitleFail
-                    AnswerMsg = "Message submission FAILED" + vbCrLf + _
-                        "Your message was not submitted to outbox" + vbCrLf + vbCrLf + AnswerMsg
+                    AnswerMsg = e_Fail + vbCrLf + vbCrLf + AnswerMsg
                 End If
                 Beep()
                 MsgBox(AnswerMsg, MsgBoxStyle.Critical, Title)
