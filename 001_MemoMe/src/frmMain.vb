@@ -110,7 +110,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         LoadINI()
         ' Only Hebrew captions are set here. Otherwise the existing caption values are kept.
